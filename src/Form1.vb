@@ -545,8 +545,11 @@ Public Class Form1
                     keys.Add(LCase(dat(0)))
 
                 ElseIf typ = Typenum.shrinking Then
-                    span.Remove(span.Count)
-                    keys.Remove(keys.Count)
+                    ' As in PopulateFirstLevel, a stray "End" at depth 0 leaves the stacks empty.
+                    If span.Count > 0 Then
+                        span.Remove(span.Count)
+                        keys.Remove(keys.Count)
+                    End If
 
                 End If
 
