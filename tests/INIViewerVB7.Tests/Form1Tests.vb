@@ -90,7 +90,8 @@ Public Class Form1Tests
             Dim folder As String = Path.GetDirectoryName(form.TextBox1.Text)
             Dim record As String = Path.Combine(folder, "notepad.args")
             Dim notepad As String = Path.Combine(folder, "notepad.exe")
-            File.WriteAllText(notepad, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & record & "'" & vbLf)
+            ' It stays open, as Notepad does: Button1_Click activates it by its process id.
+            File.WriteAllText(notepad, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & record & "'" & vbLf & "exec sleep 10" & vbLf)
             Diagnostics.Process.Start("chmod", "+x """ & notepad & """").WaitForExit()
             Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
             Environment.SetEnvironmentVariable("PATH", folder & ":" & oldPath)
