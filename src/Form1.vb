@@ -79,41 +79,47 @@ Public Class Form1
 
         Me.LineCounter = 0
 
-        ' The first pass only counts lines, so Lines can be sized exactly before the second pass
-        ' fills it.
-        Dim f As System.IO.TextReader = System.IO.File.OpenText(Me.Filename)
-        Do
-            triggerLine = f.ReadLine
-            If triggerLine Is Nothing Then
-                Exit Do
-            End If
+        ' Finally closes the reader and ends IsLoading also when a read fails, so later
+        ' selections are not ignored.
+        Dim f As System.IO.TextReader = Nothing
+        Try
+            ' The first pass only counts lines, so Lines can be sized exactly before the second pass
+            ' fills it.
+            f = System.IO.File.OpenText(Me.Filename)
+            Do
+                triggerLine = f.ReadLine
+                If triggerLine Is Nothing Then
+                    Exit Do
+                End If
 
-            Me.LineCounter += 1
-        Loop
+                Me.LineCounter += 1
+            Loop
 
-        f.Close()
+            f.Close()
 
 
-        ' Lines is 0-based: a file with N lines gives indexes 0 to N-1.
-        ReDim Me.Lines(0 To CType(Me.LineCounter - 1, Integer))
+            ' Lines is 0-based: a file with N lines gives indexes 0 to N-1.
+            ReDim Me.Lines(0 To CType(Me.LineCounter - 1, Integer))
 
-        f = System.IO.File.OpenText(Me.Filename)
-        triggerLine = f.ReadLine()
-        Me.LineCounter = 0
-        Do While Not (triggerLine Is Nothing)
-
-            Me.Lines(Me.LineCounter) = triggerLine
-            Me.LineCounter += 1
-
+            f = System.IO.File.OpenText(Me.Filename)
             triggerLine = f.ReadLine()
+            Me.LineCounter = 0
+            Do While Not (triggerLine Is Nothing)
 
-        Loop
+                Me.Lines(Me.LineCounter) = triggerLine
+                Me.LineCounter += 1
 
-        f.Close()
+                triggerLine = f.ReadLine()
 
-        Call Me.PopulateFirstLevel()
+            Loop
 
-        Me.IsLoading = False
+            f.Close()
+
+            Call Me.PopulateFirstLevel()
+        Finally
+            If f IsNot Nothing Then f.Close()
+            Me.IsLoading = False
+        End Try
 
     End Sub
 
@@ -574,6 +580,8 @@ Public Class Form1
         Dim Msg As Integer
         ' The path is quoted so a file name with spaces reaches Notepad as one argument.
         Msg = Shell("notepad.exe """ & Me.TextBox1.Text & """", AppWinStyle.NormalFocus)
+        ' Shell returns at once, so this waits until Notepad's window takes input.
+        System.Diagnostics.Process.GetProcessById(Msg).WaitForInputIdle()
         ' Gives the new Notepad process focus by its process ID so the keystrokes below go to it.
         ' Ctrl+G opens its Go To dialog, then the line number and Enter are typed in.
         AppActivate(Msg)
