@@ -73,7 +73,7 @@ Public Class Form1
 
     Private Sub LoadINIFile()
 
-        Dim triggerLine As String
+        Dim fileLine As String
 
         Me.IsLoading = True
 
@@ -87,8 +87,8 @@ Public Class Form1
             ' fills it.
             f = System.IO.File.OpenText(Me.Filename)
             Do
-                triggerLine = f.ReadLine
-                If triggerLine Is Nothing Then
+                fileLine = f.ReadLine
+                If fileLine Is Nothing Then
                     Exit Do
                 End If
 
@@ -102,14 +102,14 @@ Public Class Form1
             ReDim Me.Lines(0 To CType(Me.LineCounter - 1, Integer))
 
             f = System.IO.File.OpenText(Me.Filename)
-            triggerLine = f.ReadLine()
+            fileLine = f.ReadLine()
             Me.LineCounter = 0
-            Do While Not (triggerLine Is Nothing)
+            Do While Not (fileLine Is Nothing)
 
-                Me.Lines(Me.LineCounter) = triggerLine
+                Me.Lines(Me.LineCounter) = fileLine
                 Me.LineCounter += 1
 
-                triggerLine = f.ReadLine()
+                fileLine = f.ReadLine()
 
             Loop
 
@@ -577,14 +577,14 @@ Public Class Form1
         ' Tag is 0-based and Notepad counts lines from 1.
         LineP = LineP + 1
 
-        Dim Msg As Integer
+        Dim ProcessId As Integer
         ' The path is quoted so a file name with spaces reaches Notepad as one argument.
-        Msg = Shell("notepad.exe """ & Me.TextBox1.Text & """", AppWinStyle.NormalFocus)
+        ProcessId = Shell("notepad.exe """ & Me.TextBox1.Text & """", AppWinStyle.NormalFocus)
         ' Shell returns at once, so this waits until Notepad's window takes input.
-        System.Diagnostics.Process.GetProcessById(Msg).WaitForInputIdle()
+        System.Diagnostics.Process.GetProcessById(ProcessId).WaitForInputIdle()
         ' Gives the new Notepad process focus by its process ID so the keystrokes below go to it.
         ' Ctrl+G opens its Go To dialog, then the line number and Enter are typed in.
-        AppActivate(Msg)
+        AppActivate(ProcessId)
         System.Windows.Forms.SendKeys.Send("^g")
         System.Windows.Forms.SendKeys.Send(CStr(LineP))
         System.Windows.Forms.SendKeys.Send("{ENTER}")
