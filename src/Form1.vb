@@ -314,8 +314,8 @@ Public Class Form1
     End Sub
 
     Sub PopulateFirstLevel()
-        Dim d As String
-        Dim l As String
+        Dim Comment As String
+        Dim Line As String
         Dim i As Integer
         Dim lineNumber As Long
 
@@ -331,12 +331,12 @@ Public Class Form1
 
         For lineNumber = LBound(Lines) To UBound(Lines)
 
-            Me.ParseLine(l, d, Me.Lines(lineNumber))
+            Me.ParseLine(Line, Comment, Me.Lines(lineNumber))
 
-            If l <> "" Then
+            If Line <> "" Then
 
                 Dim dat As Object
-                dat = Split(l, " ")
+                dat = Split(Line, " ")
                 Dim typ As Typenum = Typenum.unknown
 
                 '---------------------------------------------------------------------------------------
@@ -375,7 +375,7 @@ Public Class Form1
                     ' Only lines outside every block become top-level nodes. Tag keeps the 0-based
                     ' index into Lines, which selection and the Notepad jump use.
                     If keys.Count = 0 Then
-                        firstblocknode = Me.TreeView1.Nodes.Add(l & d)
+                        firstblocknode = Me.TreeView1.Nodes.Add(Line & Comment)
                         firstblocknode.Tag = lineNumber
 
                     End If
