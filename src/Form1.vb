@@ -457,7 +457,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub DoProgressiveLoad(ByVal PNode As System.Windows.Forms.TreeNode, ByVal StartKey As Long, ByVal StopKey As Long)
+    Private Sub DoProgressiveLoad(ByVal PNode As System.Windows.Forms.TreeNode, ByVal StartIndex As Long, ByVal StopIndex As Long)
 
         Dim Comment, Line As String
         Dim i As Integer
@@ -466,14 +466,14 @@ Public Class Form1
         Dim span As Collection
         Dim keys As Collection
 
-        Dim firstblocknode As System.Windows.Forms.TreeNode
+        Dim childnode As System.Windows.Forms.TreeNode
 
         span = New Collection
         keys = New Collection
 
-        firstblocknode = New System.Windows.Forms.TreeNode
+        childnode = New System.Windows.Forms.TreeNode
 
-        For lineNumber = StartKey To StopKey
+        For lineNumber = StartIndex To StopIndex
 
             'loest die Zeile in Inhalt 'Line' und Kommentar 'Comment' auf
             Me.ParseLine(Line, Comment, Me.Lines(lineNumber))
@@ -520,15 +520,15 @@ Public Class Form1
                     ' Lines at depth 0 get no node here, so the selected header, which
                     ' PopulateFirstLevel already shows, is not added a second time.
                     If span.Count <> 0 Then
-                        firstblocknode = New System.Windows.Forms.TreeNode
-                        Dim firstblockparent As System.Windows.Forms.TreeNode
+                        childnode = New System.Windows.Forms.TreeNode
+                        Dim parentnode As System.Windows.Forms.TreeNode
                         ' span holds the handle of each open block's node, and the innermost is
                         ' last. FromHandle turns it back into the node, so the line is added under
                         ' the block that is open at this depth.
-                        firstblockparent = System.Windows.Forms.TreeNode.FromHandle(Me.TreeView1, CType(span.Item(span.Count), IntPtr))
-                        firstblocknode.Text = Line & Comment
-                        firstblocknode.Tag = lineNumber
-                        firstblockparent.Nodes.Add(firstblocknode)
+                        parentnode = System.Windows.Forms.TreeNode.FromHandle(Me.TreeView1, CType(span.Item(span.Count), IntPtr))
+                        childnode.Text = Line & Comment
+                        childnode.Tag = lineNumber
+                        parentnode.Nodes.Add(childnode)
                     End If
                 End If
 
@@ -541,11 +541,11 @@ Public Class Form1
                     If span.Count = 0 Then
                         span.Add(PNode.Handle)
                     Else
-                        ' firstblocknode was added to its parent above, before its handle is
+                        ' childnode was added to its parent above, before its handle is
                         ' pushed here. That order lets FromHandle find it later when its children
-                        ' are added. The first block opened (the header at StartKey) pushes PNode
+                        ' are added. The first block opened (the header at StartIndex) pushes PNode
                         ' instead, so nested lines hang under the node that was selected.
-                        span.Add(firstblocknode.Handle)
+                        span.Add(childnode.Handle)
                     End If
 
                     keys.Add(LCase(dat(0)))
