@@ -99,7 +99,7 @@ Public Class Form1
 
 
             ' Lines is 0-based: a file with N lines gives indexes 0 to N-1.
-            ReDim Me.Lines(0 To CType(Me.LineCounter - 1, Integer))
+            ReDim Me.Lines(0 To Me.LineCounter - 1)
 
             f = System.IO.File.OpenText(Me.Filename)
             fileLine = f.ReadLine()
@@ -280,7 +280,7 @@ Public Class Form1
         '---------------------------------------------------------------------------------------
         'Zeilen gliedern in Inhalt und Kommentar
         '---------------------------------------------------------------------------------------
-        Dim position As Long        'Position des ";"-Beginns des Kommentars in der Zeile.
+        Dim position As Integer     'Position des ";"-Beginns des Kommentars in der Zeile.
         l = ""    'l: Inhalt
         c = ""    'c: Kommentar
 
@@ -291,12 +291,12 @@ Public Class Form1
         'und soll Kommentare ausgegeben werden
         If position >= 0 And Chk_Comments.Checked Then
             'Kommentar der Zeile in 'c' bereitstellen
-            c = Microsoft.VisualBasic.Strings.Right(data, CType((data.Length - (position)), Integer))
+            c = Microsoft.VisualBasic.Strings.Right(data, data.Length - position)
         End If
 
         'Zeile in 'l' bereitstellen und den Kommentar aus der Zeile loeschen
         If position >= 0 Then
-            l = (Microsoft.VisualBasic.Strings.Left(data, CType(position, Integer)))
+            l = Microsoft.VisualBasic.Strings.Left(data, position)
         Else
             l = data
         End If
