@@ -442,17 +442,17 @@ Public Class Form1
             Return
         End If
 
-        Dim StopIndex As String
+        Dim StopIndex As Long
 
         ' The range to expand runs from this node's line to the next top-level node's line,
         ' inclusive. For the last node it runs to the final line of the file.
         If e.Node.NextNode Is Nothing Then
-            StopIndex = CStr(UBound(Me.Lines))
+            StopIndex = UBound(Me.Lines)
         Else
-            StopIndex = CStr(e.Node.NextNode.Tag)
+            StopIndex = CType(e.Node.NextNode.Tag, Long)
         End If
 
-        Me.DoProgressiveLoad(e.Node, CType(e.Node.Tag, Long), CLng(StopIndex))
+        Me.DoProgressiveLoad(e.Node, CType(e.Node.Tag, Long), StopIndex)
 
 
     End Sub
